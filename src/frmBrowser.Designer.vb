@@ -40,7 +40,6 @@ Partial Class frmBrowser
         Me.Name = "frmBrowser"
         Me.ShowInTaskbar = False
         Me.Text = "frmBrowser"
-        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.ResumeLayout(False)
 
     End Sub

@@ -27,6 +27,8 @@ Public Class frmBrowser
         End If
 
         blnCompleted = False
+        '全画面に表示する
+        Me.Bounds = Screen.PrimaryScreen.Bounds
         MyBase.Show()
         Me.webBrowser.Navigate(uriPage)
 

@@ -425,7 +425,7 @@ Public Class frmMain
         Me.ExitToolStripMenuItem.Enabled = True
         Me.SettingToolStripMenuItem.Enabled = True
         Me.StartToolStripContextMenuItem.Enabled = True
-        Me.StartToolStripContextMenuItem.Enabled = False
+        Me.StopToolStripContextMenuItem.Enabled = False
         Me.ExitToolStripContextMenuItem.Enabled = True
 
         'データグリッドにプログラム定義を読み込む
@@ -477,7 +477,7 @@ Public Class frmMain
         Me.ExitToolStripMenuItem.Enabled = True
         Me.SettingToolStripMenuItem.Enabled = True
         Me.StartToolStripContextMenuItem.Enabled = True
-        Me.StartToolStripContextMenuItem.Enabled = False
+        Me.StopToolStripContextMenuItem.Enabled = False
         Me.ExitToolStripContextMenuItem.Enabled = True
         Me.btnStart.Focus()
 
@@ -507,7 +507,7 @@ Public Class frmMain
         Me.ExitToolStripMenuItem.Enabled = True
         Me.SettingToolStripMenuItem.Enabled = False
         Me.StartToolStripContextMenuItem.Enabled = False
-        Me.StartToolStripContextMenuItem.Enabled = True
+        Me.StopToolStripContextMenuItem.Enabled = True
         Me.ExitToolStripContextMenuItem.Enabled = True
 
     End Sub
@@ -851,7 +851,7 @@ Public Class frmMain
         'リターン    ：
         '--------------------------------------------------------------------------------
 
-        Call Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.Topic)
+        Call Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
 
     End Sub
 
@@ -932,6 +932,12 @@ Public Class frmMain
 
         Call Me.StartToolStripMenuItem_Click(sender, e)
 
+    End Sub
+
+    Private Sub MainToolStripContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainToolStripContextMenuItem.Click
+        'コンテキストメニューのWebSignageを開くをクリック
+        Me.WindowState = FormWindowState.Normal
+        Me.Activate()
     End Sub
 
     Private Sub StopToolStripContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopToolStripContextMenuItem.Click
