@@ -39,6 +39,7 @@ Partial Class frmBrowser
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmBrowser"
         Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "frmBrowser"
         Me.ResumeLayout(False)
 

@@ -147,6 +147,7 @@ Partial Class frmMain
         '
         'dgvProgram
         '
+        Me.dgvProgram.AllowUserToAddRows = False
         Me.dgvProgram.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgvProgram.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colTitle, Me.colUrl, Me.colTime, Me.colScroll, Me.colScrollSpeed, Me.colEffectStart, Me.colEffectEnd})
         Me.dgvProgram.Location = New System.Drawing.Point(6, 18)
@@ -163,14 +164,12 @@ Partial Class frmMain
         '
         Me.colTitle.HeaderText = "タイトル"
         Me.colTitle.Name = "colTitle"
-        Me.colTitle.ReadOnly = True
         Me.colTitle.Width = 120
         '
         'colUrl
         '
         Me.colUrl.HeaderText = "URL"
         Me.colUrl.Name = "colUrl"
-        Me.colUrl.ReadOnly = True
         Me.colUrl.ToolTipText = "コンテンツのURL"
         Me.colUrl.Width = 200
         '
@@ -182,7 +181,6 @@ Partial Class frmMain
         Me.colTime.DefaultCellStyle = DataGridViewCellStyle2
         Me.colTime.HeaderText = "時間(秒)"
         Me.colTime.Name = "colTime"
-        Me.colTime.ReadOnly = True
         Me.colTime.ToolTipText = "コンテンツを表示する時間の長さ"
         Me.colTime.Width = 80
         '
@@ -191,7 +189,6 @@ Partial Class frmMain
         Me.colScroll.HeaderText = "スクロール"
         Me.colScroll.Items.AddRange(New Object() {"する", "しない"})
         Me.colScroll.Name = "colScroll"
-        Me.colScroll.ReadOnly = True
         Me.colScroll.Width = 80
         '
         'colScrollSpeed
@@ -199,7 +196,6 @@ Partial Class frmMain
         Me.colScrollSpeed.HeaderText = "速度"
         Me.colScrollSpeed.Items.AddRange(New Object() {"N/A", "1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
         Me.colScrollSpeed.Name = "colScrollSpeed"
-        Me.colScrollSpeed.ReadOnly = True
         Me.colScrollSpeed.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
         Me.colScrollSpeed.ToolTipText = "スクロールの速さ（1遅い～10速い）"
         Me.colScrollSpeed.Width = 60
@@ -209,7 +205,6 @@ Partial Class frmMain
         Me.colEffectStart.HeaderText = "エフェクト(開始)"
         Me.colEffectStart.Items.AddRange(New Object() {"フェードイン", "なし"})
         Me.colEffectStart.Name = "colEffectStart"
-        Me.colEffectStart.ReadOnly = True
         Me.colEffectStart.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.colEffectStart.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
         Me.colEffectStart.Width = 110
@@ -219,7 +214,6 @@ Partial Class frmMain
         Me.colEffectEnd.HeaderText = "エフェクト(終了)"
         Me.colEffectEnd.Items.AddRange(New Object() {"フェードアウト", "なし"})
         Me.colEffectEnd.Name = "colEffectEnd"
-        Me.colEffectEnd.ReadOnly = True
         Me.colEffectEnd.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.colEffectEnd.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
         Me.colEffectEnd.Width = 110
