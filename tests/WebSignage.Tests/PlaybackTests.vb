@@ -1,0 +1,41 @@
+''' <summary>Playback through frmBrowser and the web engine stand-in, its log and the tray menu.</summary>
+Public Class PlaybackTests
+    Inherits UiTest
+
+    <Fact>
+    Public Sub PlayShowsLoadedPagesInOrderSkipsAnUnreachableOneLogsThemAndStops()
+        Dim blnTrayDuringPlay As Boolean() = Nothing
+        Using server As New PageServer
+            Settings.LOGSAVE = "1"
+            Settings.LOGFOLDER = TempFolder
+            Settings.HTTPTIMEOUT = "1"
+            WriteProgram({"A", server.Url & "a.html", "1", "しない", "N/A", "なし", "なし"},
+                         {"不達", "http://127.0.0.1:" & PageServer.FreePort() & "/none.html", "1", "しない", "N/A", "なし", "なし"},
+                         {"B", server.Url & "b.html", "0", "する", "10", "なし", "フェードアウト"})
+            Using d As New Dialogs(Dialogs.CancelRegistration)
+                Dim frm = OpenMain(d)
+                Dim mnuTray = frm.NotifyIcon1.ContextMenuStrip
+                d.Idle = Function()
+                             ' Stop once playback has wrapped back to the first row and shows it.
+                             If server.Requests.Count < 3 OrElse frm.OwnedForms.Length = 0 Then Return False
+                             blnTrayDuringPlay = {frm.StartToolStripContextMenuItem.Enabled, frm.StopToolStripContextMenuItem.Enabled}
+                             mnuTray.Items("StopToolStripContextMenuItem").PerformClick()
+                             Return True
+                         End Function
+                mnuTray.Items("StartToolStripContextMenuItem").PerformClick()
+
+                Assert.Equal({"/a.html", "/b.html", "/a.html"}, server.Requests)
+                Assert.Equal({False, True}, blnTrayDuringPlay)
+                Assert.True(frm.btnStart.Enabled And frm.btnEdit.Enabled And Not frm.btnStop.Enabled)
+                Assert.True(frm.StartToolStripContextMenuItem.Enabled And Not frm.StopToolStripContextMenuItem.Enabled)
+                Assert.Empty(frm.OwnedForms)
+                Assert.Equal(1, d.Shown.Count)
+            End Using
+            Dim lines = File.ReadAllLines(Directory.GetFiles(TempFolder).Single(), Text.Encoding.Default)
+            Assert.EndsWith("に開始", lines(2))
+            Assert.Equal({server.Url & "a.html", server.Url & "b.html", server.Url & "a.html"}, lines.Skip(4).Take(3).Select(Function(l) l.Split(ControlChars.Tab)(1)))
+            Assert.EndsWith("に終了", lines(8))
+            Assert.Equal(10, lines.Length)
+        End Using
+    End Sub
+End Class
