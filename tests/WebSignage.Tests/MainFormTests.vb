@@ -158,9 +158,10 @@ Public Class MainFormTests
             WriteProgram({"ページ", server.Url & "a.html", "1", "しない", "N/A", "なし", "なし"})
             Using d As New Dialogs(Dialogs.CancelRegistration)
                 Dim frm As frmMain = Nothing
+                Dim dtmLimit = Now.AddMinutes(1)
                 d.Idle = Function()
                              frm = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-                             If frm Is Nothing OrElse frm.OwnedForms.Length = 0 Then Return False
+                             If frm Is Nothing OrElse (frm.OwnedForms.Length = 0 AndAlso Now < dtmLimit) Then Return False
                              blnPlaying = frm.btnStop.Enabled
                              frm.btnStop.PerformClick()
                              Return True

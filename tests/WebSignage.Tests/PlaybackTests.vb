@@ -15,9 +15,10 @@ Public Class PlaybackTests
             Using d As New Dialogs(Dialogs.CancelRegistration)
                 Dim frm = OpenMain(d)
                 Dim mnuTray = frm.NotifyIcon1.ContextMenuStrip
+                Dim dtmLimit = Now.AddMinutes(1)
                 d.Idle = Function()
                              ' Stop once playback has wrapped back to the first row and shows it.
-                             If server.Requests.Count < 3 OrElse frm.OwnedForms.Length = 0 Then Return False
+                             If (server.Requests.Count < 3 OrElse frm.OwnedForms.Length = 0) AndAlso Now < dtmLimit Then Return False
                              blnTrayDuringPlay = {frm.StartToolStripContextMenuItem.Enabled, frm.StopToolStripContextMenuItem.Enabled}
                              mnuTray.Items("StopToolStripContextMenuItem").PerformClick()
                              Return True

@@ -37,16 +37,6 @@ Friend Class Dialogs
         End If
     End Sub
 
-    ''' <summary>Pumps messages until Idle has finished.</summary>
-    Public Sub WaitIdle(seconds As Integer)
-        Dim dtmLimit = Now.AddSeconds(seconds)
-        Do While Idle IsNot Nothing AndAlso Now < dtmLimit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(Idle Is Nothing, "timed out")
-    End Sub
-
     Public Shared Function Answer(result As DialogResult) As Action(Of Form)
         Return Sub(f) f.DialogResult = result
     End Function
