@@ -158,13 +158,16 @@ Public Class MainFormTests
             WriteProgram({"ページ", server.Url & "a.html", "1", "しない", "N/A", "なし", "なし"})
             Using d As New Dialogs(Dialogs.CancelRegistration)
                 Dim frm As frmMain = Nothing
-                Dim dtmLimit = Now.AddMinutes(1)
+                Dim dtmLimit = Now.AddSeconds(30)
                 d.Idle = Function()
                              frm = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-                             If frm Is Nothing OrElse (frm.OwnedForms.Length = 0 AndAlso Now < dtmLimit) Then Return False
-                             blnPlaying = frm.btnStop.Enabled
-                             frm.btnStop.PerformClick()
-                             Return True
+                             If frm Is Nothing Then Return False
+                             If Now > dtmLimit Then frm.intStop = 1     'gives up; the asserts below then fail
+                             If frm.OwnedForms.Length > 0 AndAlso frm.intStop = 0 Then
+                                 blnPlaying = frm.btnStop.Enabled
+                                 frm.btnStop.PerformClick()
+                             End If
+                             Return frm.intStop = 1
                          End Function
                 frm = OpenMain(d)
                 Assert.True(frm.btnStart.Enabled)

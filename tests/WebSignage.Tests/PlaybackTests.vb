@@ -15,13 +15,15 @@ Public Class PlaybackTests
             Using d As New Dialogs(Dialogs.CancelRegistration)
                 Dim frm = OpenMain(d)
                 Dim mnuTray = frm.NotifyIcon1.ContextMenuStrip
-                Dim dtmLimit = Now.AddMinutes(1)
+                Dim dtmLimit = Now.AddSeconds(30)
                 d.Idle = Function()
+                             If Now > dtmLimit Then frm.intStop = 1     'gives up; the asserts below then fail
                              ' Stop once playback has wrapped back to the first row and shows it.
-                             If (server.Requests.Count < 3 OrElse frm.OwnedForms.Length = 0) AndAlso Now < dtmLimit Then Return False
-                             blnTrayDuringPlay = {frm.StartToolStripContextMenuItem.Enabled, frm.StopToolStripContextMenuItem.Enabled}
-                             mnuTray.Items("StopToolStripContextMenuItem").PerformClick()
-                             Return True
+                             If blnTrayDuringPlay Is Nothing AndAlso server.Requests.Count >= 3 AndAlso frm.OwnedForms.Length > 0 Then
+                                 blnTrayDuringPlay = {frm.StartToolStripContextMenuItem.Enabled, frm.StopToolStripContextMenuItem.Enabled}
+                                 mnuTray.Items("StopToolStripContextMenuItem").PerformClick()
+                             End If
+                             Return frm.intStop = 1
                          End Function
                 mnuTray.Items("StartToolStripContextMenuItem").PerformClick()
 
