@@ -8,6 +8,8 @@ Public Class MainFormTests
     <Fact>
     Public Sub StartOpensMainFormThroughMyApplicationBehindRegistration()
         Dim intRows As Integer = -1
+        Settings.Pos = New Drawing.Point(0, 0)
+        Settings.Save()
         WriteProgram(rowNews, rowGuide)
         Using d As New Dialogs(Dialogs.CancelRegistration, Dialogs.Answer(DialogResult.Yes))
             d.Idle = Function()
