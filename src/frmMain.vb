@@ -796,6 +796,9 @@ Public Class frmMain
         'リターン    ：
         '--------------------------------------------------------------------------------
 
+        '新規行（*）を選択したまま編集を終えると、Mono のデータグリッドは次の編集で最後の行を新規行として扱うため、選択を解除する
+        Me.dgvProgram.CurrentCell = Nothing
+
         '設定ファイルを保存する
         Call SaveConfiguration(strProgramFile)
 
@@ -823,6 +826,9 @@ Public Class frmMain
         'パラメタ    ：
         'リターン    ：
         '--------------------------------------------------------------------------------
+
+        '新規行（*）の選択を解除する（保存と同じ）
+        Me.dgvProgram.CurrentCell = Nothing
 
         'データグリッドにプログラム定義を読み込む
         Call Me.LoadConfiguration(strProgramFile)

@@ -8,8 +8,6 @@ Public Class MainFormTests
     <Fact>
     Public Sub StartOpensMainFormThroughMyApplicationBehindRegistration()
         Dim intRows As Integer = -1
-        Settings.Pos = New Drawing.Point(0, 0)
-        Settings.Save()
         WriteProgram(rowNews, rowGuide)
         Using d As New Dialogs(Dialogs.CancelRegistration, Dialogs.Answer(DialogResult.Yes))
             d.Idle = Function()
@@ -24,8 +22,10 @@ Public Class MainFormTests
             Assert.Equal({"frmRegistration", "本当に終了しますか？"}, d.Shown)
         End Using
         Assert.Equal(2, intRows)
+        ' The exit saves the moved position; the settings left at their defaults come back as they were.
         Settings.Reload()
         Assert.Equal(New Drawing.Point(40, 30), Settings.Pos)
+        Assert.Equal({"0", "0", "30", "C:\Temp"}, {Settings.ICONSTART, Settings.AUTOSTART, Settings.HTTPTIMEOUT, Settings.LOGFOLDER})
     End Sub
 
     <Fact>
@@ -124,6 +124,23 @@ Public Class MainFormTests
         Dim x = XDocument.Load(ProgramFile)
         Assert.Equal({"お知らせ", "フロア案内"}, x.Root.Elements("Program").Select(Function(p) p.Attribute("Title").Value))
         Assert.Equal(rowGuide.Skip(1), x.Root.Elements("Program")(1).Elements().Select(Function(e) e.Value))
+    End Sub
+
+    <Fact>
+    Public Sub SaveAndCancelKeepEveryProgramAfterTheNewRowWasCurrent()
+        WriteProgram(rowNews, rowGuide)
+        Using d As New Dialogs(Dialogs.CancelRegistration)
+            Dim frm = OpenMain(d)
+            Dim dgv = frm.dgvProgram
+            For Each btnEnd In {frm.btnSave, frm.btnCancel}
+                frm.btnEdit.PerformClick()
+                dgv.CurrentCell = dgv(0, dgv.NewRowIndex)
+                btnEnd.PerformClick()
+                frm.btnEdit.PerformClick()
+                frm.btnSave.PerformClick()
+                Assert.Equal(2, XDocument.Load(ProgramFile).Root.Elements("Program").Count())
+            Next
+        End Using
     End Sub
 
     <Fact>

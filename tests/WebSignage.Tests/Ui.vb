@@ -49,8 +49,8 @@ Friend Class Dialogs
 End Class
 
 ''' <summary>
-''' Each test starts from default settings and writes the Program.xml that frmMain reads from
-''' the test host's folder; the file is removed afterwards.
+''' Each test starts as on a new install, with no saved settings, and writes the Program.xml that
+''' frmMain reads from the test host's folder; the file is removed afterwards.
 ''' </summary>
 Public MustInherit Class UiTest
     Implements IDisposable
@@ -60,14 +60,17 @@ Public MustInherit Class UiTest
     Protected ReadOnly TempFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly forms As New List(Of Form)
 
+    ''' <summary>Mono keeps user settings under XDG_DATA_HOME; the tests keep theirs in a folder of their own.</summary>
+    Private Shared ReadOnly SettingsFolder As String = Path.Combine(Path.GetTempPath(), "WebSignage.Tests.settings")
+
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", SettingsFolder)
+    End Sub
+
     Protected Sub New()
-        ' Mono's Settings.Reset() keeps the saved values, so the defaults are set one by one.
-        Settings.AUTOSTART = "0"
-        Settings.LOGSAVE = "0"
-        Settings.LOGFOLDER = "C:\Temp"
-        Settings.HTTPTIMEOUT = "30"
-        Settings.REGISTRATIONNAME = ""
-        Settings.REGISTRATIONPASSWORD = ""
+        ' As on a new install: nothing saved, every setting at its default.
+        If Directory.Exists(SettingsFolder) Then Directory.Delete(SettingsFolder, True)
+        Settings.Reload()
         Directory.CreateDirectory(TempFolder)
     End Sub
 
