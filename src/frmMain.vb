@@ -555,6 +555,8 @@ Public Class frmMain
 
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call CloseLogFile()
+        '終了時にトレイアイコンが残っていると、Mono は X 接続を閉じた後にそれを破棄して異常終了するため、先に隠す
+        Me.NotifyIcon1.Visible = False
     End Sub
 
     ''' <summary>

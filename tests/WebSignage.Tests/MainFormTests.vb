@@ -197,14 +197,15 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub ExitAsksAndNoKeepsTheWindowWhileYesClosesIt()
+    Public Sub ExitAsksAndNoKeepsTheWindowAndTrayIconWhileYesClosesBoth()
         WriteProgram(rowNews)
         Using d As New Dialogs(Dialogs.CancelRegistration, Dialogs.Answer(DialogResult.No), Dialogs.Answer(DialogResult.Yes))
             Dim frm = OpenMain(d)
             frm.btnExit.PerformClick()
-            Assert.True(frm.Visible)
+            Assert.True(frm.Visible And frm.NotifyIcon1.Visible)
             frm.ExitToolStripMenuItem.PerformClick()
-            Assert.False(frm.Visible)
+            ' The tray icon goes before the program ends; Mono would otherwise dispose it after the X connection is gone.
+            Assert.False(frm.Visible Or frm.NotifyIcon1.Visible)
             Assert.Equal({"frmRegistration", "本当に終了しますか？", "本当に終了しますか？"}, d.Shown)
         End Using
     End Sub
