@@ -20,6 +20,7 @@ Public Class frmMain
     ''' </summary>
     Public intStop As Integer                           '終了時の制御フラグ
     Dim strProgramFile As String                        'プログラム設定ファイルパス
+    Dim rowChanged As DataGridViewRow                   '編集された行（Mono のデータグリッドは IsCurrentRowDirty を立てないため）
 
     Public Sub New()
         ' The same file is read by LoadConfiguration and overwritten by SaveConfiguration.
@@ -800,6 +801,11 @@ Public Class frmMain
 
         '新規行（*）を選択したまま編集を終えると、Mono のデータグリッドは次の編集で最後の行を新規行として扱うため、選択を解除する
         Me.dgvProgram.CurrentCell = Nothing
+        'セルまたは行の検証で拒否されて、その行に戻ったときは保存しない
+        My.Application.DoEvents()
+        If Not Me.dgvProgram.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
 
         '設定ファイルを保存する
         Call SaveConfiguration(strProgramFile)
@@ -1039,6 +1045,8 @@ Public Class frmMain
         'リターン    ：
         '--------------------------------------------------------------------------------
 
+        rowChanged = Me.dgvProgram.Rows(e.RowIndex)
+
         If e.ColumnIndex = 2 Then
             '時間のセルを編集したあと、時間にゼロが設定されていたらワーニング
             If Me.dgvProgram.Item(2, Me.dgvProgram.CurrentCell.RowIndex).Value = "0" Then
@@ -1075,11 +1083,13 @@ Public Class frmMain
         dgvProgram = DirectCast(sender, DataGridView)
 
         ' The new row is left to RowValidating, which checks every cell once the row is committed.
-        If e.RowIndex = dgvProgram.NewRowIndex Then
+        'Mono のデータグリッドでは入力中の新規行はまだ新規行のままのため、入力された値はここで検証する
+        If e.RowIndex = dgvProgram.NewRowIndex AndAlso Not dgvProgram.IsCurrentCellInEditMode Then
             Exit Sub
         End If
 
-        If Not dgvProgram.IsCurrentCellDirty Then
+        'Mono のデータグリッドは IsCurrentCellDirty を立てないため、元の値と異なる値も変更として扱う
+        If Not dgvProgram.IsCurrentCellDirty AndAlso e.FormattedValue.ToString() = CStr(dgvProgram(e.ColumnIndex, e.RowIndex).FormattedValue) Then
             '変更処理がなければ戻って次の処理へ
             Exit Sub
         End If
@@ -1133,7 +1143,7 @@ Public Class frmMain
                 End If
             Next cell
         ElseIf e.RowIndex <> dgvProgram.NewRowIndex Then
-            If Not dgvProgram.IsCurrentRowDirty Then
+            If Not dgvProgram.IsCurrentRowDirty AndAlso dgvProgram.CurrentRow IsNot rowChanged Then
                 '変更処理がなければ戻って次の処理へ
                 Exit Sub
             Else
@@ -1150,6 +1160,22 @@ Public Class frmMain
 
     End Sub
 
+    Private Sub dgvProgram_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProgram.RowLeave
+        'Mono のデータグリッドは RowValidating を発生させないため、行を離れるときに同じ検証をして、拒否した行に戻る
+        '（新規行は値を読めず、触れずに離れれば捨てられるため検証しない）
+        Dim args As New DataGridViewCellCancelEventArgs(e.ColumnIndex, e.RowIndex)
+        Dim rowRefused As DataGridViewRow = Me.dgvProgram.Rows(e.RowIndex)
+
+        If e.RowIndex <> Me.dgvProgram.NewRowIndex Then
+            Call dgvProgram_RowValidating(sender, args)
+        End If
+        If args.Cancel Then
+            '取消しで読み込み直したなどで行がなくなっていれば戻らない
+            Me.BeginInvoke(New MethodInvoker(Sub() If Not rowRefused.DataGridView Is Nothing Then Me.dgvProgram.CurrentCell = rowRefused.Cells(e.ColumnIndex)))
+        End If
+
+    End Sub
+
     Private Sub dgvProgram_RowValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProgram.RowValidated
 
         Dim dgvProgram As DataGridView
@@ -1158,6 +1184,20 @@ Public Class frmMain
         ' Clear the row error in case the user presses ESC.   
         dgvProgram.Rows(e.RowIndex).ErrorText = Nothing
 
+    End Sub
+
+    Private Sub dgvProgram_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProgram.RowEnter
+        'Mono のデータグリッドは DefaultValuesNeeded を発生させないため、空の新規行に入ったときに既定値を設定する
+        If e.RowIndex = Me.dgvProgram.NewRowIndex AndAlso Me.dgvProgram(0, e.RowIndex).Value Is Nothing Then
+            Call dgvProgram_DefaultValuesNeeded(sender, New DataGridViewRowEventArgs(Me.dgvProgram.Rows(e.RowIndex)))
+        End If
+    End Sub
+
+    Private Sub dgvProgram_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvProgram.CellFormatting
+        'Mono のデータグリッドは新規行のセルの値を返さないため、新規行にいる間は行の写しから設定済みの既定値を表示する
+        If e.RowIndex = Me.dgvProgram.NewRowIndex AndAlso e.RowIndex = Me.dgvProgram.CurrentCellAddress.Y AndAlso e.Value Is Nothing Then
+            e.Value = CType(Me.dgvProgram.Rows(e.RowIndex).Clone(), DataGridViewRow).Cells(e.ColumnIndex).Value
+        End If
     End Sub
 
     Private Sub dgvProgram_DefaultValuesNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgvProgram.DefaultValuesNeeded

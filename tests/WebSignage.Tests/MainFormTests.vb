@@ -62,45 +62,76 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub EditMakesTheGridEditableWithDefaultsValidationAndLinkedScrollCells()
-        WriteProgram(rowNews)
-        Using d As New Dialogs(Dialogs.CancelRegistration, Dialogs.Answer(DialogResult.OK), Dialogs.Answer(DialogResult.OK))
+    Public Sub EditRefusesABadTimeAndLinksTheScrollCells()
+        WriteProgram(rowNews, rowGuide)
+        Using d As New Dialogs(Dialogs.CancelRegistration)
             Dim frm = OpenMain(d)
             Dim dgv = frm.dgvProgram
             frm.btnEdit.PerformClick()
             Assert.False(dgv.ReadOnly)
             Assert.True(dgv.AllowUserToAddRows And frm.btnSave.Enabled And frm.btnCancel.Enabled And Not frm.btnEdit.Enabled)
 
-            ' Mono's grid never raises DefaultValuesNeeded itself; raise it as the .NET grid does for a new row.
-            Dim rowNew = dgv.Rows(dgv.Rows.Add())
-            GetType(DataGridView).GetMethod("OnDefaultValuesNeeded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewRowEventArgs(rowNew)})
-            Assert.Equal({"タイトル", "http://", "60", "しない", "N/A", "フェードイン", "フェードアウト"}, rowNew.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))
-
-            ' Mono's grid never marks the current cell dirty; mark it as the .NET grid does when the user types.
-            Dim fldDirty = GetType(DataGridView).GetField("isCurrentCellDirty", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            For Each strTime In {"", "abc"}
-                dgv.CurrentCell = dgv(2, 0)
-                dgv.BeginEdit(True)
-                dgv.EditingControl.Text = strTime
-                fldDirty.SetValue(dgv, True)
-                Assert.False(dgv.EndEdit())
-                dgv.CancelEdit()
-                fldDirty.SetValue(dgv, False)
+            ' Types into the Time cell and clicks the next row; a refused value keeps the cell until Esc.
+            For Each strTime In {"abc", "", "-1", "45"}
+                TypeInto(dgv, 2, 0, strTime)
+                dgv.CurrentCell = dgv(2, 1)
+                If dgv.IsCurrentCellInEditMode Then dgv.CancelEdit()
             Next
-            Assert.Equal({"frmRegistration", "時間（秒）の値を入力してください！", "時間（秒）の値が不正です！"}, d.Shown)
-            Assert.Equal("10", CStr(dgv(2, 0).Value))
+            Assert.Equal({"frmRegistration", "時間（秒）の値が不正です！", "時間（秒）の値を入力してください！", "時間（秒）の値が不正です！"}, d.Shown)
 
-            dgv.CurrentCell = dgv(3, 0)
-            dgv.BeginEdit(True)
-            dgv.EditingControl.Text = "する"
+            TypeInto(dgv, 3, 0, "する")
             dgv.EndEdit()
             Assert.Equal("3", CStr(dgv(4, 0).Value))
-            dgv.CurrentCell = dgv(4, 0)
-            dgv.BeginEdit(True)
-            dgv.EditingControl.Text = "N/A"
+            TypeInto(dgv, 4, 0, "N/A")
             dgv.EndEdit()
             Assert.Equal("しない", CStr(dgv(3, 0).Value))
+            frm.btnSave.PerformClick()
         End Using
+        Assert.Equal("45", XDocument.Load(ProgramFile).Root.Element("Program").Element("Time").Value)
+    End Sub
+
+    <Fact>
+    Public Sub TheNewRowShowsTheDefaultsAndSaveAddsItComplete()
+        WriteProgram(rowNews)
+        Using d As New Dialogs(Dialogs.CancelRegistration)
+            Dim frm = OpenMain(d)
+            Dim dgv = frm.dgvProgram
+            frm.btnEdit.PerformClick()
+            dgv.CurrentCell = dgv(0, dgv.NewRowIndex)
+            Assert.Equal({"タイトル", "http://", "60", "しない", "N/A", "フェードイン", "フェードアウト"}, dgv.CurrentRow.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.FormattedValue)))
+            ' The Time check holds for a value typed into the new row as well.
+            TypeInto(dgv, 2, dgv.NewRowIndex, "abc")
+            Assert.False(dgv.EndEdit())
+            dgv.CancelEdit()
+            Assert.Equal({"frmRegistration", "時間（秒）の値が不正です！"}, d.Shown)
+            TypeInto(dgv, 0, dgv.NewRowIndex, "ロビー")
+            dgv.EndEdit()
+            frm.btnSave.PerformClick()
+        End Using
+        Dim programs = XDocument.Load(ProgramFile).Root.Elements("Program")
+        Assert.Equal({"お知らせ", "ロビー"}, programs.Select(Function(p) p.Attribute("Title").Value))
+        Assert.Equal({"http://", "60", "しない", "N/A", "フェードイン", "フェードアウト"}, programs(1).Elements().Select(Function(e) e.Value))
+    End Sub
+
+    <Fact>
+    Public Sub ARowWithAnEmptiedCellIsRefusedAndNeverSaved()
+        WriteProgram(rowNews, rowGuide)
+        Using d As New Dialogs(Dialogs.CancelRegistration)
+            Dim frm = OpenMain(d)
+            Dim dgv = frm.dgvProgram
+            frm.btnEdit.PerformClick()
+            ' An existing row, left for the next one; then a new row whose first edit empties its URL.
+            For Each intRow In {0, dgv.NewRowIndex}
+                TypeInto(dgv, 1, intRow, "")
+                dgv.CurrentCell = dgv(1, 1)
+                Application.DoEvents()
+                Assert.Equal(intRow, dgv.CurrentCell.RowIndex)
+                Assert.Equal("すべてのセルに値を入力してください。", dgv.Rows(intRow).ErrorText)
+                frm.btnSave.PerformClick()
+                Assert.False(dgv.ReadOnly)
+            Next
+        End Using
+        Assert.Equal({rowNews(1), rowGuide(1)}, XDocument.Load(ProgramFile).Root.Elements("Program").Select(Function(p) p.Element("Url").Value))
     End Sub
 
     <Fact>
@@ -208,5 +239,12 @@ Public Class MainFormTests
             Assert.False(frm.Visible Or frm.NotifyIcon1.Visible)
             Assert.Equal({"frmRegistration", "本当に終了しますか？", "本当に終了しますか？"}, d.Shown)
         End Using
+    End Sub
+
+    ''' <summary>Clicks a cell and types a value into it, as F2 and typing do.</summary>
+    Private Shared Sub TypeInto(dgv As DataGridView, intColumn As Integer, intRow As Integer, strText As String)
+        dgv.CurrentCell = dgv(intColumn, intRow)
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = strText
     End Sub
 End Class

@@ -5,7 +5,8 @@ Imports System.Xml.Linq
 
 ''' <summary>
 ''' Answers the modal dialogs that the program opens while a test drives it: each new top modal
-''' form is noted in Shown (its type name, or a message box's text) and handed to the next step.
+''' form is noted in Shown (its type name, or a message box's text, copied with Ctrl+C as a user
+''' can) and handed to the next step.
 ''' With no step left it is closed. Idle runs while no dialog is open, until it returns True.
 ''' </summary>
 Friend Class Dialogs
@@ -16,6 +17,7 @@ Friend Class Dialogs
     Private ReadOnly steps As Queue(Of Action(Of Form))
     Private WithEvents tmrWatch As New Timer With {.Interval = 100}
     Private frmLast As Form
+    Private blnCopying As Boolean
 
     Public Sub New(ParamArray steps() As Action(Of Form))
         Me.steps = New Queue(Of Action(Of Form))(steps)
@@ -27,10 +29,19 @@ Friend Class Dialogs
         If frmTop Is Nothing Then
             frmLast = Nothing
             If Idle IsNot Nothing AndAlso Idle() Then Idle = Nothing
-        ElseIf frmTop IsNot frmLast Then
+        ElseIf frmTop IsNot frmLast OrElse (blnCopying AndAlso Clipboard.ContainsText()) Then
+            If frmTop IsNot frmLast AndAlso frmTop.GetType().Assembly IsNot GetType(frmMain).Assembly Then
+                ' A message box: Ctrl+C copies it, and a later tick finds the text on the clipboard.
+                frmLast = frmTop
+                blnCopying = True
+                Clipboard.Clear()
+                Diagnostics.Process.Start("xdotool", "key ctrl+c").WaitForExit()
+                Exit Sub
+            End If
             frmLast = frmTop
-            Dim fld = frmTop.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Shown.Add(If(fld Is Nothing, frmTop.GetType().Name, CStr(fld.GetValue(frmTop))))
+            ' The copy holds the caption and then the text, each between dashed lines.
+            Shown.Add(If(blnCopying, Clipboard.GetText().Split({"---------------------------"}, StringSplitOptions.None)(2).Trim(), frmTop.GetType().Name))
+            blnCopying = False
             ' The step runs after this tick, so that a dialog it opens is seen by the next ones.
             Dim stepNext As Action(Of Form) = If(steps.Count > 0, steps.Dequeue(), Sub(f) f.Close())
             frmTop.BeginInvoke(stepNext, frmTop)
