@@ -1089,7 +1089,7 @@ Public Class frmMain
         End If
 
         'Mono のデータグリッドは IsCurrentCellDirty を立てないため、元の値と異なる値も変更として扱う
-        If Not dgvProgram.IsCurrentCellDirty AndAlso e.FormattedValue.ToString() = CStr(dgvProgram(e.ColumnIndex, e.RowIndex).FormattedValue) Then
+        If Not dgvProgram.IsCurrentCellDirty AndAlso Convert.ToString(e.FormattedValue) = Convert.ToString(dgvProgram(e.ColumnIndex, e.RowIndex).FormattedValue) Then
             '変更処理がなければ戻って次の処理へ
             Exit Sub
         End If
