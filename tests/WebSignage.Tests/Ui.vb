@@ -17,7 +17,7 @@ Friend Class Dialogs
     Private ReadOnly steps As Queue(Of Action(Of Form))
     Private WithEvents tmrWatch As New Timer With {.Interval = 100}
     Private frmLast As Form
-    Private blnCopying As Boolean
+    Private dtmCopied As Date?      'when Ctrl+C was pressed on the message box in front
 
     Public Sub New(ParamArray steps() As Action(Of Form))
         Me.steps = New Queue(Of Action(Of Form))(steps)
@@ -29,19 +29,17 @@ Friend Class Dialogs
         If frmTop Is Nothing Then
             frmLast = Nothing
             If Idle IsNot Nothing AndAlso Idle() Then Idle = Nothing
-        ElseIf frmTop IsNot frmLast OrElse (blnCopying AndAlso Clipboard.ContainsText()) Then
-            If frmTop IsNot frmLast AndAlso frmTop.GetType().Assembly IsNot GetType(frmMain).Assembly Then
-                ' A message box: Ctrl+C copies it, and a later tick finds the text on the clipboard.
-                frmLast = frmTop
-                blnCopying = True
-                Clipboard.Clear()
-                Diagnostics.Process.Start("xdotool", "key ctrl+c").WaitForExit()
-                Exit Sub
-            End If
+        ElseIf frmTop IsNot frmLast AndAlso frmTop.GetType().Assembly IsNot GetType(frmMain).Assembly Then
+            ' A message box: Ctrl+C copies it, and a later tick finds the text on the clipboard.
             frmLast = frmTop
-            ' The copy holds the caption and then the text, each between dashed lines.
-            Shown.Add(If(blnCopying, Clipboard.GetText().Split({"---------------------------"}, StringSplitOptions.None)(2).Trim(), frmTop.GetType().Name))
-            blnCopying = False
+            dtmCopied = Now
+            Clipboard.Clear()
+            Diagnostics.Process.Start("xdotool", "key ctrl+c").WaitForExit()
+        ElseIf frmTop IsNot frmLast OrElse (dtmCopied.HasValue AndAlso (Clipboard.ContainsText() OrElse Now > dtmCopied.Value.AddSeconds(10))) Then
+            frmLast = frmTop
+            ' The copy holds the caption and then the text, each between dashed lines; Nothing if none came.
+            Shown.Add(If(dtmCopied.HasValue, Clipboard.GetText().Split({"---------------------------"}, StringSplitOptions.None).ElementAtOrDefault(2)?.Trim(), frmTop.GetType().Name))
+            dtmCopied = Nothing
             ' The step runs after this tick, so that a dialog it opens is seen by the next ones.
             Dim stepNext As Action(Of Form) = If(steps.Count > 0, steps.Dequeue(), Sub(f) f.Close())
             frmTop.BeginInvoke(stepNext, frmTop)
