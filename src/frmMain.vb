@@ -1164,13 +1164,13 @@ Public Class frmMain
         'Mono のデータグリッドは RowValidating を発生させないため、行を離れるときに同じ検証をして、拒否した行に戻る
         '（新規行は値を読めず、触れずに離れれば捨てられるため検証しない）
         Dim args As New DataGridViewCellCancelEventArgs(e.ColumnIndex, e.RowIndex)
-        Dim rowRefused As DataGridViewRow = Me.dgvProgram.Rows(e.RowIndex)
 
         If e.RowIndex <> Me.dgvProgram.NewRowIndex Then
             Call dgvProgram_RowValidating(sender, args)
         End If
         If args.Cancel Then
             '取消しで読み込み直したなどで行がなくなっていれば戻らない
+            Dim rowRefused As DataGridViewRow = Me.dgvProgram.Rows(e.RowIndex)
             Me.BeginInvoke(New MethodInvoker(Sub() If Not rowRefused.DataGridView Is Nothing Then Me.dgvProgram.CurrentCell = rowRefused.Cells(e.ColumnIndex)))
         End If
 
