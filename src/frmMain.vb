@@ -91,6 +91,13 @@ Public Class frmMain
             End If
 
             For Each node1 As XmlNode In nodelist
+                '項目のないエントリに前のエントリの値が残らないよう、エントリごとに空にする
+                strUrl = ""
+                strTime = ""
+                strScroll = ""
+                strScrollSPeed = ""
+                strEffectStart = ""
+                strEffectEnd = ""
                 ' GetNamedItem returns Nothing when Title is absent. The resulting exception ends
                 ' the load through the general catch.
                 strTitle = node1.Attributes.GetNamedItem("Title").Value
@@ -288,6 +295,10 @@ Public Class frmMain
             'URL不正の場合
             tmrCheck.Enabled = False
             frmBrowser1.Dispose()
+            'このページで非表示にしたマウスカーソルを戻す（非表示と表示は回数で数えられる）
+            Cursor.Show()
+            'どのページも開けないときも停止などの操作を処理する
+            My.Application.DoEvents()
             Exit Sub
         End If
 
@@ -365,14 +376,16 @@ Public Class frmMain
                     End If
                 End If
             End If
-            ' Pumping messages here is the only way tmrCheck_Tick and the Stop, Exit and close
-            ' handlers get to run during playback. Without it, intEnd and intStop never change and
-            ' the loop never ends.
+            ' Pumping messages here, or above when a page fails to open, is the only way
+            ' tmrCheck_Tick and the Stop, Exit and close handlers get to run during playback.
+            ' Without it, intEnd and intStop never change and the loop never ends.
             My.Application.DoEvents()
         Loop
 
         'タイマー設定を無効にする
         tmrCheck.Enabled = False
+        'このページで非表示にしたマウスカーソルを戻す（停止のときは停止ボタンが戻す）
+        Cursor.Show()
 
     End Sub
 
@@ -780,6 +793,9 @@ Public Class frmMain
         Me.CancelToolStripMenuItem.Enabled = True
         Me.StartToolStripMenuItem.Enabled = False
         Me.StopToolStripMenuItem.Enabled = False
+        '編集中は新規行（*）も再生されてしまうため、開始ボタンとコンテキストメニューの開始も使えなくする
+        Me.btnStart.Enabled = False
+        Me.StartToolStripContextMenuItem.Enabled = False
 
         ' The pink background marks edit mode. Save and Cancel reset it to Color.Empty.
         dgvProgram.RowsDefaultCellStyle.BackColor = System.Drawing.Color.Pink
@@ -822,6 +838,8 @@ Public Class frmMain
         Me.CancelToolStripMenuItem.Enabled = False
         Me.StartToolStripMenuItem.Enabled = True
         Me.StopToolStripMenuItem.Enabled = False
+        Me.btnStart.Enabled = True
+        Me.StartToolStripContextMenuItem.Enabled = True
 
     End Sub
 
@@ -855,6 +873,8 @@ Public Class frmMain
         Me.CancelToolStripMenuItem.Enabled = False
         Me.StartToolStripMenuItem.Enabled = True
         Me.StopToolStripMenuItem.Enabled = False
+        Me.btnStart.Enabled = True
+        Me.StartToolStripContextMenuItem.Enabled = True
 
     End Sub
 

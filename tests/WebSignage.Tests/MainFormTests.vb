@@ -140,13 +140,17 @@ Public Class MainFormTests
         Using d As New Dialogs(Dialogs.CancelRegistration)
             Dim frm = OpenMain(d)
             frm.btnEdit.PerformClick()
+            ' Playing while editing would reach the new row (*) and fail on its empty cells.
+            Assert.False(frm.btnStart.Enabled Or frm.StartToolStripContextMenuItem.Enabled)
             frm.dgvProgram(0, 1).Value = "フロア案内"
             frm.btnSave.PerformClick()
             Assert.True(frm.dgvProgram.ReadOnly And frm.btnEdit.Enabled And Not frm.btnSave.Enabled)
+            Assert.True(frm.btnStart.Enabled And frm.StartToolStripContextMenuItem.Enabled)
 
             frm.btnEdit.PerformClick()
             frm.dgvProgram(0, 0).Value = "捨てる変更"
             frm.btnCancel.PerformClick()
+            Assert.True(frm.btnStart.Enabled And frm.StartToolStripContextMenuItem.Enabled)
             Assert.Equal("お知らせ", CStr(frm.dgvProgram(0, 0).Value))
             Assert.Equal("フロア案内", CStr(frm.dgvProgram(0, 1).Value))
             Assert.Equal(2, frm.dgvProgram.Rows.Count)

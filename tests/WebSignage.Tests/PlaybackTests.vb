@@ -41,4 +41,25 @@ Public Class PlaybackTests
             Assert.Equal(10, lines.Length)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StopEndsPlaybackWhenNoPageOpensWithinTheTimeout()
+        Dim blnStopClicked As Boolean
+        Settings.HTTPTIMEOUT = "0"
+        WriteProgram({"不達", "http://127.0.0.1:" & PageServer.FreePort() & "/none.html", "1", "しない", "N/A", "なし", "なし"})
+        Using d As New Dialogs(Dialogs.CancelRegistration)
+            Dim frm = OpenMain(d)
+            d.Idle = Function()
+                         frm.btnStop.PerformClick()
+                         blnStopClicked = True
+                         Return True
+                     End Function
+            ' The Stop above comes only while playback pumps messages; else this stops it after 10 s, and the test fails.
+            Using tmrLimit As New Threading.Timer(Sub(o) frm.intStop = 1, Nothing, 10000, Threading.Timeout.Infinite)
+                frm.btnStart.PerformClick()
+            End Using
+            Assert.True(blnStopClicked)
+            Assert.True(frm.btnStart.Enabled And Not frm.btnStop.Enabled)
+        End Using
+    End Sub
 End Class
