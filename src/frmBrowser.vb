@@ -23,8 +23,6 @@ Public Class frmBrowser
 
         If Not Uri.TryCreate(strUrl, UriKind.Absolute, uriPage) Then
             intErrorNumber = 1
-            '停止などの操作を処理する
-            My.Application.DoEvents()
             Exit Sub
         End If
 

@@ -64,12 +64,6 @@ Public Class frmMain
 
         iRowCount = 0
         strTitle = ""
-        strUrl = ""
-        strTime = ""
-        strScroll = ""
-        strScrollSPeed = ""
-        strEffectStart = ""
-        strEffectEnd = ""
 
         ClearConfiguration()
 
