@@ -951,7 +951,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub StartStripContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartToolStripContextMenuItem.Click
+    Private Sub StartToolStripContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartToolStripContextMenuItem.Click
         '--------------------------------------------------------------------------------
         'オブジェクト: コンテキストメニューの開始をクリック
         'パラメタ    ：
