@@ -110,16 +110,16 @@ Public Class frmSettings
         '............................................
         ' 起動時自動スタート　*　
         If chkAutoStart.Checked = True Then
-            My.Settings.AUTOSTART = CStr(1)
+            My.Settings.AUTOSTART = "1"
         Else
-            My.Settings.AUTOSTART = CStr(0)
+            My.Settings.AUTOSTART = "0"
         End If
 
         ' 起動時：アイコン化　*　
         If chkIconStart.Checked = True Then
-            My.Settings.ICONSTART = CStr(1)
+            My.Settings.ICONSTART = "1"
         Else
-            My.Settings.ICONSTART = CStr(0)
+            My.Settings.ICONSTART = "0"
         End If
 
         ' ログファイル保存場所　*　
@@ -127,9 +127,9 @@ Public Class frmSettings
 
         ' ログを保存する　*　
         If chkLogSave.Checked = True Then
-            My.Settings.LOGSAVE = CStr(1)
+            My.Settings.LOGSAVE = "1"
         Else
-            My.Settings.LOGSAVE = CStr(0)
+            My.Settings.LOGSAVE = "0"
         End If
 
         ' HTTP通信 待ち時間　*　
